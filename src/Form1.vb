@@ -305,8 +305,10 @@ Public Class Form1
         If level > 5 Then
             vitez()
         Else
-            ' Each new level draws on a fresh bitmap and a new Graphics object. All drawing goes
-            ' to g and appears only after PictureBox1.Refresh.
+            ' Each new level draws on a fresh bitmap and a new Graphics object; the previous ones
+            ' are disposed. All drawing goes to g and appears only after PictureBox1.Refresh.
+            If g IsNot Nothing Then g.Dispose()
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = New Bitmap(595, 595)
             g = Graphics.FromImage(PictureBox1.Image)
             Dim x, y As Integer
