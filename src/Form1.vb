@@ -283,14 +283,15 @@ Public Class Form1
 
     Public Sub pauza()
         ' Timer1 decides paused or running. Both timers and the two menu items are switched
-        ' together so they stay in step.
+        ' together so they stay in step. Pokračovat is enabled only while paused, so a game that
+        ' was lost or won stays stopped.
         If Timer1.Enabled = True Then
             Timer1.Enabled = False
             Timer2.Enabled = False
             PauzaToolStripMenuItem.Enabled = False          'PŘI PAUZE DEAKTIVUJEME DALŠÍ PAUZU
             PokračovatToolStripMenuItem.Enabled = True      'PŘI PAUZE AKTIVIZUJEME POKRAČOVAT, ABY HRÁČ MOHL HRÁT DÁL
         Else
-            If Timer1.Enabled = False Then
+            If PokračovatToolStripMenuItem.Enabled = True Then
                 Timer1.Enabled = True
                 Timer2.Enabled = True
                 PauzaToolStripMenuItem.Enabled = True
@@ -346,6 +347,8 @@ Public Class Form1
             Label2.Text = "Skóre: " & score
             Timer1.Start()
             Timer2.Start()
+            PauzaToolStripMenuItem.Enabled = True
+            PokračovatToolStripMenuItem.Enabled = False
         End If
     End Sub
 

@@ -147,6 +147,8 @@ Public Class Form1Tests
             Layout(f, 1, 14, Form1.smerHrace.dolu)
             Tick2(f)
             Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
+            Key(f, Keys.Space)
+            Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
         End Using
     End Sub
 
@@ -164,6 +166,8 @@ Public Class Form1Tests
             Field(f, "score").SetValue(f, 5 * 184 - 1)
             Pole(f)(2, 15) = O.bod
             Tick1(f)
+            Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
+            Key(f, Keys.Space)
             Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
         End Using
     End Sub
