@@ -145,11 +145,9 @@ Public Class Form1
 
     'FUNKCE SPUŠTĚNÁ NA NÁHODNÝ VÝBĚR SMĚRU PROTIVNÍKA
     Public Sub vybratSmerProtihrace(ByVal i As Integer)
-        Dim A(7) As Integer
         'GENERACE NÁHODNÉHO SMĚRU PRO PROTIVNÍKA, KTERÝ JE CELÉ ČÍSLO V ROZMEZÍ 1 AŽ
         'PO POČET DEFINOVANÝCH SMĚRŮ (V TOMTO PŘÍPADĚ 4)
-        A(i) = r.Next(4) + 1
-        Select Case A(i)
+        Select Case r.Next(4) + 1
             Case 1
                 pohybProtihrace(i) = smerHrace.nahoru       'POHYB NAHORU
             Case 2
