@@ -97,7 +97,7 @@ Public Class Form1
     Public Sub VnitrniStena()
 
         Dim a, b As Integer
-            For i As Integer = 1 To 40
+        For i As Integer = 1 To 40
             Do
                 ' r.Next(15) + 1 gives 1 to 15, so walls land only in the interior. The player's
                 ' cell is already marked hrac and never counts as volno.
