@@ -91,6 +91,13 @@ Public Class Form1Tests
         Assert.Equal(O.hrac, p(1, 15))
     End Sub
 
+    'A lost or won game is stopped, and Space does not start it again.
+    Private Shared Sub AssertStaysStoppedAfterSpace(ByVal f As Form1)
+        Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
+        Key(f, Keys.Space)
+        Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
+    End Sub
+
     <Fact>
     Public Sub StartBuildsLevelOneBoard()
         Using f = Started()
@@ -146,9 +153,7 @@ Public Class Form1Tests
         Using f = Started()
             Layout(f, 1, 14, Form1.smerHrace.dolu)
             Tick2(f)
-            Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
-            Key(f, Keys.Space)
-            Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
+            AssertStaysStoppedAfterSpace(f)
         End Using
     End Sub
 
@@ -166,9 +171,7 @@ Public Class Form1Tests
             Field(f, "score").SetValue(f, 5 * 184 - 1)
             Pole(f)(2, 15) = O.bod
             Tick1(f)
-            Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
-            Key(f, Keys.Space)
-            Assert.False(f.Timer1.Enabled Or f.Timer2.Enabled)
+            AssertStaysStoppedAfterSpace(f)
         End Using
     End Sub
 
